@@ -53,7 +53,7 @@ Public Class ChoosePlayers
         PlayerSequence(1).myAlias = txt_alias_player2.Text
         PlayerSequence(1).MyTypeOfPlayer = cmb_yellow.Text
 
-        Me.Hide()
+        Me.Close()
 
 
     End Sub

@@ -439,8 +439,8 @@ Module MainMod
         Dim PawnInx As Integer = -1
         Dim kader As PictureBox = MainFrm.focus_kader
 
-        ' A Nothing Tag marks an empty cell.
-        If IsNothing(ThisPictureBox.Tag) Then
+        ' A Nothing or "" Tag marks an empty cell.
+        If IsNothing(ThisPictureBox.Tag) OrElse ThisPictureBox.Tag = "" Then
             PawnInx = -1
         Else
             PawnInx = GetPawnInx(ThisPictureBox)
@@ -559,7 +559,7 @@ Module MainMod
 
         If MainFrm.c_g06_y01.Tag = "" Then
             For i = 0 To Pawns.Length - 1
-                If Pawns(i).MyColor = "Yellow" And Left(Pawns(i).MyCurrentLocation.Name, 4) = "home" Then
+                If Pawns(i).MyColor = "Yellow" And Left(Pawns(i).MyCurrentLocation.Name, 6) = "home_y" Then
                     Pawns(i).CanMove = True
                     Pawns(i).Destination = MainFrm.c_g06_y01
                     ' The array grows one slot per record and always has exactly as many elements
@@ -1044,6 +1044,8 @@ Module MainMod
 
         MainFrm.btn_cast.Enabled = True
         MainFrm.btn_cast.Image = graphics.pb_cast_enabled.Image
+        MainFrm.move_options.Enabled = False
+        MainFrm.move_options.Image = graphics.moves_disabled.Image
         Waiting4Selection = False
         DiceClickBeingProcessed = False
         Info(PlayerSequence(CurrentPlayer).myAlias & " please throw the die.")

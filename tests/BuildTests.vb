@@ -1,6 +1,7 @@
 Public Class BuildTests
     <Fact>
     Public Sub MainWindowLoadsPlayersAndPiecesOnTheirStartCells()
+        Pente_Grammai.My.MyProject.Forms.MainFrm = Nothing
         Dim frm = Board()
         Assert.Equal("Green", PlayerSequence(0).myColor)
         Assert.Equal("Yellow", PlayerSequence(1).myColor)

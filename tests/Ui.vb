@@ -16,6 +16,53 @@ Module Ui
         Return Pente_Grammai.My.MyProject.Forms.graphics
     End Function
 
+    ''' <summary>A fresh game as SetUpNewGame starts it, with the given player types.</summary>
+    Public Function NewGame(green As String, yellow As String) As MainFrm
+        Dim frm = Board()
+        frm.Timer.Enabled = False
+        InitPlayers()
+        PlayerSequence(0).MyTypeOfPlayer = green
+        PlayerSequence(1).MyTypeOfPlayer = yellow
+        CurrentPlayer = 0
+        Seen.Clear()
+        SetUpNewGame()
+        Return frm
+    End Function
+
+    ' A throw as Timer_Tick makes it: the die keeps the value that a repeated move reads again.
+    Public Sub Cast(score As Integer)
+        Board.Die.Tag = score
+        ProcessThisTurn(score)
+    End Sub
+
+    Public Function Cell(name As String) As PictureBox
+        Return CType(Board.Controls(name), PictureBox)
+    End Function
+
+    ''' <summary>Puts a piece on a cell with the bookkeeping that DoBoardDragDrop does.</summary>
+    Public Sub Place(pawn As Integer, name As String)
+        Pawns(pawn).MyCurrentLocation.Image = Nothing
+        Pawns(pawn).MyCurrentLocation.Tag = ""
+        Pawns(pawn).MyCurrentLocation = Cell(name)
+        Cell(name).Tag = Pawns(pawn).MyBaseLocation.Name
+        Cell(name).Image = If(Pawns(pawn).MyColor = "Green", Art.green_33.Image, Art.yellow_33.Image)
+    End Sub
+
+    ''' <summary>Raises a control's event through its protected On... method, as Windows Forms does.</summary>
+    Public Sub Raise(ctl As Control, onEvent As String, Optional args As EventArgs = Nothing)
+        args = If(args, EventArgs.Empty)
+        GetType(Control).GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance,
+                                   Nothing, {args.GetType}, Nothing).Invoke(ctl, {args})
+    End Sub
+
+    Public Function Mouse(button As MouseButtons) As MouseEventArgs
+        Return New MouseEventArgs(button, 1, 5, 5, 0)
+    End Function
+
+    Public Sub Drop(piece As PictureBox, target As PictureBox)
+        Raise(target, "OnDragDrop", New DragEventArgs(New DataObject(piece), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+    End Sub
+
     ''' <summary>Runs action while answer handles the topmost modal dialog each time one is open.</summary>
     Public Sub Answering(answer As Action(Of Form), action As Action)
         Dim t As New Timer With {.Interval = 150}
@@ -34,16 +81,12 @@ Module Ui
         End Try
     End Sub
 
-    ''' <summary>A message box's caption and text (Mono keeps the text in a private field).</summary>
+    ''' <summary>A dialog's caption and, for a message box, its text (Mono keeps it in a private field).</summary>
     Public Function Describe(f As Form) As String
         Dim texts = From fld In f.GetType.GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     Where fld.FieldType Is GetType(String) Select CStr(fld.GetValue(f))
         Return f.Text & ": " & String.Join(" ", texts)
     End Function
-
-    Public Sub Reply(f As Form, result As DialogResult)
-        f.DialogResult = result
-    End Sub
 
     Public Sub Pump(done As Func(Of Boolean), Optional seconds As Integer = 20)
         Dim stopAt = Now.AddSeconds(seconds)
