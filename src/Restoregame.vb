@@ -266,6 +266,8 @@ Public Class Restoregame
 
 
         GameStage = "Running"
+        UserBreaksOffGame = False
+        MainFrm.StopGame.Enabled = True
 
         Call log("Game Restored, player " & PlayerSequence(CurrentPlayer).myAlias & " continues...")
 

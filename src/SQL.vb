@@ -218,9 +218,11 @@ Module SQL
         Dim cast As Integer
         moves = 0
         cast = 0
-        ' Enabled states are stored as 1/0 and read back with GetBoolean in Get_SaveGames.
-        If MainFrm.move_options.Enabled = True Then moves = 1
-        If MainFrm.btn_cast.Enabled = True Then cast = 1
+        ' Enabled states are stored as 1/0 and read back with GetBoolean in Get_SaveGames. In a running
+        ' game they follow Waiting4Selection; the buttons' own Enabled reads False under Mono while
+        ' the modal save dialog has disabled the main form.
+        If Waiting4Selection Then moves = 1
+        If Not Waiting4Selection Then cast = 1
         Try
             If Connect.State = ConnectionState.Closed Then Connect.Open()
             Dim SQLCmd As System.Data.SQLite.SQLiteCommand = Connect.CreateCommand

@@ -63,14 +63,19 @@ Module Ui
         Raise(target, "OnDragDrop", New DragEventArgs(New DataObject(piece), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
     End Sub
 
-    ''' <summary>Runs action while answer handles the topmost modal dialog each time one is open.</summary>
+    ''' <summary>
+    ''' Runs action while answer handles each modal dialog that opens, topmost first. The answer
+    ''' runs from the message queue, so a dialog it opens in turn is answered too.
+    ''' </summary>
     Public Sub Answering(answer As Action(Of Form), action As Action)
+        Dim answered As New HashSet(Of Form)
         Dim t As New Timer With {.Interval = 150}
         AddHandler t.Tick, Sub()
-                               Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                               Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso Not answered.Contains(f))
                                If top Is Nothing Then Exit Sub
+                               answered.Add(top)
                                Seen.Add(Describe(top))
-                               answer(top)
+                               top.BeginInvoke(Sub() answer(top))
                            End Sub
         t.Start()
         Try
