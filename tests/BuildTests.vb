@@ -15,4 +15,16 @@ Public Class BuildTests
             Assert.Same(If(i < 5, Art.green_33.Image, Art.yellow_33.Image), cell.Image)
         Next
     End Sub
+
+    <Fact>
+    Public Sub AboutShowsNameAndVersionAndCloses()
+        Dim shown = ""
+        Answering(Sub(f)
+                      Dim about = CType(f, frmAbout)
+                      shown = about.lbl_title.Text & " " & about.lbl_version.Text
+                      about.btn_close.PerformClick()
+                  End Sub, Sub() Board.AboutAgonTheQueensGuardsToolStripMenuItem.PerformClick())
+        Assert.Equal("Pente Grammai Version 1.0.0.0", shown)
+        Assert.Empty(Application.OpenForms.OfType(Of frmAbout))
+    End Sub
 End Class

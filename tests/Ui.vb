@@ -51,8 +51,8 @@ Module Ui
     ''' <summary>Raises a control's event through its protected On... method, as Windows Forms does.</summary>
     Public Sub Raise(ctl As Control, onEvent As String, Optional args As EventArgs = Nothing)
         args = If(args, EventArgs.Empty)
-        GetType(Control).GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance,
-                                   Nothing, {args.GetType}, Nothing).Invoke(ctl, {args})
+        ctl.GetType.GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance,
+                              Nothing, {args.GetType}, Nothing).Invoke(ctl, {args})
     End Sub
 
     Public Function Mouse(button As MouseButtons) As MouseEventArgs
