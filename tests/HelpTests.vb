@@ -33,7 +33,7 @@ Public Class HelpTests
 
     <Fact>
     Public Sub MissingPdfIsReported()
-        Dim pdf = IO.Path.Combine(Pente_Grammai.My.MyProject.Application.Info.DirectoryPath, "pente-grammai.pdf")
+        Dim pdf = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pente-grammai.pdf")
         IO.File.Move(pdf, pdf & ".away")
         Try
             Seen.Clear()
