@@ -111,15 +111,25 @@ Public Class GameTests
         Assert.False(frm.move_options.Enabled)
     End Sub
 
+    ''' <summary>
+    ''' From late in a game: three pieces of each side on its Sacred Line, one at home, one on the
+    ''' circuit. (From the start a game can also lock: with all ten pieces on the ten cells none moves.)
+    ''' </summary>
     <Fact>
     Public Sub ComputerAgainstComputerPlaysToTheEnd()
-        Dim frm = Board()
+        Dim frm = NewGame(HumanOpponent, HumanOpponent)
+        For Each move In {"9 c_g08_y03", "4 c_g03_y08", "5 c_g07_y02", "6 c_g09_y04", "7 c_g10_y05",
+                          "0 home_y04", "1 home_y03", "2 home_y02", "5 home_g04", "6 home_g03", "7 home_g02"}
+            Place(CInt(move.Split(" "c)(0)), move.Split(" "c)(1))
+        Next
+        PlayerSequence(0).MyTypeOfPlayer = ComputerOpponent
+        PlayerSequence(1).MyTypeOfPlayer = ComputerOpponent
         frm.Timer.Interval = 1
         Try
             Answering(Sub(f) f.DialogResult = DialogResult.OK,
                       Sub()
-                          NewGame(ComputerOpponent, ComputerOpponent)
-                          Pump(Function() GameStage = "Idle", 900)
+                          frm.btn_cast_Click(Nothing, Nothing)
+                          Pump(Function() GameStage = "Idle", 600)
                       End Sub)
         Finally
             frm.Timer.Interval = 1000

@@ -7,7 +7,7 @@ Public Class SaveLoadTests
         Connect = New SQLiteConnection("Data Source=" & IO.Path.Combine(IO.Path.GetTempPath, Guid.NewGuid.ToString("N") & ".db") & ";version=3;")
         Connect.Open()
         Using cmd = Connect.CreateCommand
-            cmd.CommandText = IO.File.ReadAllText("PenteGrammai.sql")
+            cmd.CommandText = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PenteGrammai.sql"))
             cmd.ExecuteNonQuery()
         End Using
     End Sub
