@@ -375,9 +375,9 @@ Module Init
         ' the last two digits are kept, so 123 gives "y23".
         Dim ThePB_NAME As String = "y" + Right("0" + BestemmingNummer.ToString, 2)
         For Each obj As PictureBox In MainFrm.Controls.OfType(Of PictureBox)()
-            ' Any PictureBox whose name ends in these three characters matches, and the first one
-            ' in control order wins. For example, 6 gives "y06", which matches c_g01_y06.
-            If Right(obj.Name, 3) = ThePB_NAME Then
+            ' Only circuit cells whose name ends in these three characters match. For example, 6
+            ' gives "y06", which matches c_g01_y06.
+            If Left(obj.Name, 2) = "c_" And Right(obj.Name, 3) = ThePB_NAME Then
                 ReturnValue = obj
                 Exit For
             End If

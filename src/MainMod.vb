@@ -212,9 +212,6 @@ Module MainMod
                 Info("Move any moveable piece " & MainFrm.Die.Tag.ToString & " space(s).")
             End If
 
-            MainFrm.move_options.Enabled = True
-            MainFrm.move_options.Image = graphics.moves_enabled.Image
-
             ' The computer plays the top-ranked move at once. This calls DoBoardDragDrop again
             ' from inside this call, so extra turns nest on the call stack.
             If PlayerSequence(CurrentPlayer).MyTypeOfPlayer = "Computer Opponent" Then
@@ -223,6 +220,8 @@ Module MainMod
                 Exit Sub
             End If
 
+            MainFrm.move_options.Enabled = True
+            MainFrm.move_options.Image = graphics.moves_enabled.Image
             Exit Sub
         End If
 

@@ -111,6 +111,27 @@ Public Class GameTests
         Assert.False(frm.move_options.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub MovesButtonStaysOffWhileTheComputerEntersAndPlaysAgain()
+        Dim frm = NewGame(HumanOpponent, ComputerOpponent)
+        Place(9, "c_g08_y03")
+        ' Yellow, the computer, takes the die; the test throws for it.
+        SwapPlayers()
+        frm.Timer.Enabled = False
+        Dim offered As New List(Of Boolean)
+        Dim watch As EventHandler = Sub() If frm.pb_temp.Visible Then offered.Add(frm.move_options.Enabled)
+        AddHandler frm.pb_temp.LocationChanged, watch
+        Try
+            Cast(2)
+        Finally
+            RemoveHandler frm.pb_temp.LocationChanged, watch
+        End Try
+        Assert.Contains("Yellow brought a new piece on the track.", Logged)
+        Assert.Same(frm.c_g10_y05, Pawns(9).MyCurrentLocation)
+        Assert.NotEmpty(offered)
+        Assert.DoesNotContain(True, offered)
+    End Sub
+
     ''' <summary>
     ''' From late in a game: three pieces of each side on its Sacred Line, one at home, one on the
     ''' circuit. (From the start a game can also lock: with all ten pieces on the ten cells none moves.)

@@ -100,6 +100,18 @@ Public Class RulesTests
     End Sub
 
     <Fact>
+    Public Sub YellowMovesOntoItsCircuitCellNotTheSacredLineTwin()
+        NewGame(HumanOpponent, HumanOpponent)
+        Place(5, "c_g08_y03")
+        Place(9, "c_g04_y09")
+        ' A move's animation brings its destination to the front of the board's controls.
+        Board.home_y04.BringToFront()
+        CurrentPlayer = 1
+        Cast(5)
+        Assert.Same(Cell("c_g09_y04"), Pawns(9).Destination)
+    End Sub
+
+    <Fact>
     Public Sub FullSacredLineWinsTheGame()
         Dim frm = NewGame(HumanOpponent, HumanOpponent)
         For i = 5 To 9
