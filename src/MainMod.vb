@@ -24,6 +24,9 @@ Module MainMod
         If Pawns(PawnNummer).Ousted And Left(pb_sender.Name, 2) = "c_" Then Pawns(PawnNummer).Ousted = False
 
         MainFrm.focus_kader.Visible = False
+        ' This move spends the list of moves, so the list cannot open during its animation.
+        MainFrm.move_options.Enabled = False
+        MainFrm.move_options.Image = graphics.moves_disabled.Image
 
         ' Entering the board from any home cell sets this flag. It skips the extra-turn handling
         ' below and instead recomputes moves with the same die value, without a new throw.

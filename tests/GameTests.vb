@@ -98,14 +98,18 @@ Public Class GameTests
         Answering(Sub(f) CType(f, MovesFrm).btn_exit.PerformClick(), Sub() Raise(frm.move_options, "OnClick"))
         Assert.Same(frm.c_g01_y06, Pawns(4).MyCurrentLocation)
         Assert.True(Waiting4Selection)
-        Answering(Sub(f)
-                      Dim list = CType(f, MovesFrm)
-                      Assert.Equal({"1", "on Circuit", "further on circuit", "20"}, list.lv.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
-                      list.lv.Items(0).Selected = True
-                      Assert.Same(frm.c_g01_y06, frm.focus_rood.Parent)
-                      list.btn_move.PerformClick()
-                  End Sub, Sub() Raise(frm.move_options, "OnClick"))
+        Dim offered = MovesButtonWhileMoving(
+            Sub() Answering(Sub(f)
+                                Dim list = CType(f, MovesFrm)
+                                Assert.Equal({"1", "on Circuit", "further on circuit", "20"}, list.lv.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
+                                list.lv.Items(0).Selected = True
+                                Assert.Same(frm.c_g01_y06, frm.focus_rood.Parent)
+                                list.btn_move.PerformClick()
+                            End Sub, Sub() Raise(frm.move_options, "OnClick")))
         Assert.Same(frm.c_g03_y08, Pawns(4).MyCurrentLocation)
+        ' While the chosen move is played, the list cannot be opened again to play it twice.
+        Assert.NotEmpty(offered)
+        Assert.DoesNotContain(True, offered)
         Assert.Equal(1, CurrentPlayer)
         ' Green's list is gone with its turn.
         Assert.False(frm.move_options.Enabled)
@@ -118,14 +122,7 @@ Public Class GameTests
         ' Yellow, the computer, takes the die; the test throws for it.
         SwapPlayers()
         frm.Timer.Enabled = False
-        Dim offered As New List(Of Boolean)
-        Dim watch As EventHandler = Sub() If frm.pb_temp.Visible Then offered.Add(frm.move_options.Enabled)
-        AddHandler frm.pb_temp.LocationChanged, watch
-        Try
-            Cast(2)
-        Finally
-            RemoveHandler frm.pb_temp.LocationChanged, watch
-        End Try
+        Dim offered = MovesButtonWhileMoving(Sub() Cast(2))
         Assert.Contains("Yellow brought a new piece on the track.", Logged)
         Assert.Same(frm.c_g10_y05, Pawns(9).MyCurrentLocation)
         Assert.NotEmpty(offered)

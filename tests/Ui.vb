@@ -101,6 +101,20 @@ Module Ui
         Loop
     End Sub
 
+    ''' <summary>Runs action and tells, for each step of a piece's animation, whether the moves button was enabled.</summary>
+    Public Function MovesButtonWhileMoving(action As Action) As List(Of Boolean)
+        Dim frm = Board()
+        Dim offered As New List(Of Boolean)
+        Dim watch As EventHandler = Sub() If frm.pb_temp.Visible Then offered.Add(frm.move_options.Enabled)
+        AddHandler frm.pb_temp.LocationChanged, watch
+        Try
+            action()
+        Finally
+            RemoveHandler frm.pb_temp.LocationChanged, watch
+        End Try
+        Return offered
+    End Function
+
     Public Function Logged() As String
         Return String.Join(vbLf, Board.lst_log.Items.Cast(Of Object))
     End Function
