@@ -1046,8 +1046,6 @@ Module MainMod
 
         MainFrm.btn_cast.Enabled = True
         MainFrm.btn_cast.Image = graphics.pb_cast_enabled.Image
-        MainFrm.move_options.Enabled = False
-        MainFrm.move_options.Image = graphics.moves_disabled.Image
         Waiting4Selection = False
         DiceClickBeingProcessed = False
         Info(PlayerSequence(CurrentPlayer).myAlias & " please throw the die.")
