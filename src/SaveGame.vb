@@ -37,7 +37,7 @@ Public Class SaveGame
 
     ''' <summary>
     ''' Application.DoEvents lets the status bar repaint during the save, but it also handles
-    ''' pending clicks, which is why Cancel and Exit are disabled while saving.
+    ''' pending clicks, which is why Save, Cancel and Exit are disabled while saving.
     ''' </summary>
     Private Sub Meld(txt As String)
         ' display text in status bar
@@ -70,8 +70,9 @@ Public Class SaveGame
             MsgBox("Please give this save game a description first.", MsgBoxStyle.Exclamation, "Fox and Geese says:")
             txt_description.Select()
         Else
-            ' disable the Cancel and Exit buttons while saving
+            ' disable the Save, Cancel and Exit buttons while saving
             Me.Cursor = Cursors.AppStarting
+            btn_save.Enabled = False
             btn_cancel.Enabled = False
             btn_exit.Enabled = False
 
@@ -90,7 +91,11 @@ Public Class SaveGame
                 Me.Cursor = Cursors.Default
                 MsgBox("Could not save Meta Game Data")
                 Meld("Cannot continue save without correctly Stored Meta Game data.")
-                ' Steps 2 and 3 are skipped when the meta record could not be written.
+                ' Steps 2 and 3 are skipped when the meta record could not be written; nothing was
+                ' stored, so the buttons come back and the save can be tried again.
+                btn_save.Enabled = True
+                btn_exit.Enabled = True
+                btn_cancel.Enabled = True
                 Exit Sub
             End If
 

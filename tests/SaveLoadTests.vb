@@ -20,7 +20,10 @@ Public Class SaveLoadTests
         End Using
     End Function
 
-    ''' <summary>File > Save Current Game: first with no description, then with one; returns the status line.</summary>
+    ''' <summary>
+    ''' File > Save Current Game: first with no description, then with one and a second click that
+    ''' arrives while the save runs; returns the status line.
+    ''' </summary>
     Private Shared Function Save(description As String) As String
         Dim status = ""
         Answering(Sub(f)
@@ -30,6 +33,7 @@ Public Class SaveLoadTests
                       Else
                           d.btn_save.PerformClick()
                           d.txt_description.Text = description
+                          d.BeginInvoke(Sub() d.btn_save.PerformClick())
                           d.btn_save.PerformClick()
                           status = d.lbl_status.Items("status").Text
                           d.btn_exit.PerformClick()
