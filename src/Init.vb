@@ -85,6 +85,7 @@ Module Init
         log(s)
         MainMod.Info("Game Idle")
         GameStage = "Idle"
+        MainFrm.btn_cast.Enabled = False
         MainFrm.btn_cast.Image = graphics.pb_cast_disabled.Image
         MainFrm.move_options.Enabled = False
         MainFrm.move_options.Image = graphics.moves_disabled.Image

@@ -458,9 +458,9 @@ Module MainMod
             Else
                 ' All drops are disabled first. Only the selected pawn's Destination is
                 ' re-enabled, so a human can drop only on the computed cell. A pawn that cannot
-                ' move leaves every cell closed.
+                ' move, or any pawn before the die is thrown, leaves every cell closed.
                 DisAllowDropOnAll()
-                If Pawns(PawnInx).MyColor = PlayerSequence(CurrentPlayer).myColor And Pawns(PawnInx).CanMove Then
+                If Pawns(PawnInx).MyColor = PlayerSequence(CurrentPlayer).myColor And Pawns(PawnInx).CanMove And Waiting4Selection Then
                     MouseIsDown = True
                     Pawns(PawnInx).Destination.AllowDrop = True
                     ' The highlight frame is moved inside the destination cell to mark the one

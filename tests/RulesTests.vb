@@ -43,6 +43,9 @@ Public Class RulesTests
         Assert.Equal(0, CurrentPlayer)
         Assert.True(frm.btn_cast.Enabled)
         Assert.False(Waiting4Selection)
+        ' The last throw let a home piece enter; before the new throw it may not be dragged.
+        Raise(Pawns(0).MyCurrentLocation, "OnMouseDown", Mouse(MouseButtons.Left))
+        Assert.False(frm.focus_kader.Visible)
     End Sub
 
     <Fact>
