@@ -47,6 +47,8 @@ Public Class RemoveSaveGames
                 End With
                 Me.lv.Items.Add(ListV_Item)
             End While
+            reader.Close()
+            Command.Dispose()
         Catch ex As Exception
             If Debugrun = True Then
                 WriteLog("[VulEdit_lv] error: " & ex.Message)

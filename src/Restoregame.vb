@@ -149,6 +149,8 @@ Public Class Restoregame
         If RecordNotFound = False Then
             Me.Cursor = Cursors.Default
             MsgBox("Could not retrieve Meta Game Data, restore not possible")
+            GameStage = "Idle"
+            MainFrm.txt_info.Text = "Game idle"
             Exit Sub
         End If
 
@@ -204,6 +206,8 @@ Public Class Restoregame
         If RecordNotFound = False Then
             Me.Cursor = Cursors.Default
             MsgBox("Could not retrieve Player Information, restore not possible")
+            GameStage = "Idle"
+            MainFrm.txt_info.Text = "Game idle"
             Exit Sub
         End If
 
@@ -221,6 +225,8 @@ Public Class Restoregame
         If RecordNotFound = False Then
             Me.Cursor = Cursors.Default
             MsgBox("Could not retrieve Pawn Information, restore not possible")
+            GameStage = "Idle"
+            MainFrm.txt_info.Text = "Game idle"
             Exit Sub
         End If
 

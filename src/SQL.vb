@@ -65,6 +65,8 @@ Module SQL
                 Restoregame.lv.Items.Add(myItem)
 
             End While
+            SQLCmd.Dispose()
+            RDR.Close()
             If Restoregame.lv.Items.Count >= 1 Then
                 'Haal eerste record uit listview om Restore knop goed te vullen
                 Dim myItem As New ListViewItem
@@ -286,10 +288,9 @@ Module SQL
             If Connect.State = ConnectionState.Open Then Connect.Close()
         Catch ex As Exception
             MsgBox("[GME_SEQ1_NEXTVAL] error: " & ex.Message, vbExclamation + vbOKOnly, "The Game says:")
-            GME_SEQ1_NEXTVAL = -1
+            MHN_NEXTVAL = -1
         End Try
-        ' The result is always MHN_NEXTVAL. The -1 set in the handler is replaced here, so -1
-        ' comes back only when the failure happened before the new value was computed.
+        ' The result is always MHN_NEXTVAL, which the handler sets to -1 on any failure.
         GME_SEQ1_NEXTVAL = MHN_NEXTVAL
     End Function
 
