@@ -7,10 +7,9 @@ Public Class MainFrm
     ''' </summary>
     Private Sub MainFrm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LogDir = IO.Path.Combine(My.Application.Info.DirectoryPath, "log")
-        ' The year, month, day, hour, minute and second are appended without zero padding. So hour
-        ' 1, minute 5, second 9 adds "159" to the name, and the name can be shorter than a full
-        ' timestamp.
-        DebugLogFile = IO.Path.Combine(LogDir, "Debugrun_" & DateTime.Now.Year.ToString & DateTime.Now.Month.ToString & DateTime.Now.Day.ToString & DateTime.Now.Hour.ToString & DateTime.Now.Minute.ToString & DateTime.Now.Second.ToString & ".log")
+        ' The year, month, day, hour, minute and second are appended with zero padding, so each
+        ' second of a run gets a name of its own.
+        DebugLogFile = IO.Path.Combine(LogDir, "Debugrun_" & DateTime.Now.ToString("yyyyMMddHHmmss") & ".log")
         'Define players palyers
         InitPlayers()
         'planting the pawns on the board 
