@@ -219,7 +219,7 @@ Public Class MainFrm
     End Sub
 
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles SaveCurrentGameToolStripMenuItem.Click
         ' Saving is only offered for a running game. Otherwise it shows a message and opens no
         ' dialog.
         If Not GameStage = "Running" Then
@@ -908,7 +908,7 @@ Public Class MainFrm
         DoBoardDragLeave(sender, e, home_y02)
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem5.Click
+    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles LoadPreviousGameToolStripMenuItem.Click
         If GameStage = "Running" Then
             ' A YesNo box only returns Yes or No, so only No leaves the current game running. When
             ' no game is running, the restore dialog opens without asking.
@@ -963,7 +963,7 @@ Public Class MainFrm
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem6.Click
+    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles RemoveSavedGameToolStripMenuItem.Click
         RemoveSaveGames.ShowDialog()
     End Sub
 
@@ -992,11 +992,11 @@ Public Class MainFrm
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
+    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles AboutProfessorIrvingFinkelToolStripMenuItem.Click
         Finkel.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles GameRulesToolStripMenuItem.Click
         Dim helpfile As String
         ' The help file is looked up next to the path in the first command-line argument, which is
         ' the program as it was started.

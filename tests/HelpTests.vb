@@ -2,7 +2,7 @@ Public Class HelpTests
     <Fact>
     Public Sub GameRulesOpensTheShippedHelpFileInAChmViewer()
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", "xchm")
-        Board.ToolStripMenuItem2.PerformClick()
+        Board.GameRulesToolStripMenuItem.PerformClick()
         Dim viewer = ""
         Pump(Function()
                  viewer = IO.Directory.GetDirectories("/proc").Select(Function(p) IO.Path.Combine(p, "cmdline")) _
@@ -26,7 +26,7 @@ Public Class HelpTests
                       shown = d.Label2.Text
                       Assert.Equal(New Drawing.Size(250, 188), d.PictureBox1.Image.Size)
                       d.btn_close.PerformClick()
-                  End Sub, Sub() Board.ToolStripMenuItem3.PerformClick())
+                  End Sub, Sub() Board.AboutProfessorIrvingFinkelToolStripMenuItem.PerformClick())
         Assert.StartsWith("Professor Irving Finkel", shown)
         Assert.Empty(Application.OpenForms.OfType(Of Finkel))
     End Sub

@@ -38,7 +38,7 @@ Public Class SaveLoadTests
                           status = d.lbl_status.Items("status").Text
                           d.btn_exit.PerformClick()
                       End If
-                  End Sub, Sub() Board.ToolStripMenuItem4.PerformClick())
+                  End Sub, Sub() Board.SaveCurrentGameToolStripMenuItem.PerformClick())
         Return status
     End Function
 
@@ -55,7 +55,7 @@ Public Class SaveLoadTests
                       row.Selected = True
                       Raise(d.lv, "OnMouseClick", Mouse(MouseButtons.Left))
                       d.btn_restore.PerformClick()
-                  End Sub, Sub() Board.ToolStripMenuItem5.PerformClick())
+                  End Sub, Sub() Board.LoadPreviousGameToolStripMenuItem.PerformClick())
     End Sub
 
     <Fact>
@@ -64,7 +64,7 @@ Public Class SaveLoadTests
         Board()
         GameStage = "Idle"
         Seen.Clear()
-        Answering(Sub(f) f.DialogResult = DialogResult.OK, Sub() Board.ToolStripMenuItem4.PerformClick())
+        Answering(Sub(f) f.DialogResult = DialogResult.OK, Sub() Board.SaveCurrentGameToolStripMenuItem.PerformClick())
         Assert.Single(Seen, Function(s) s.StartsWith("Alquerque says:: One can only save running Games."))
         NewGame(HumanOpponent, ComputerOpponent)
         Cast(2)
@@ -134,7 +134,7 @@ Public Class SaveLoadTests
                       d.btn_restore.PerformClick()
                       left = d.lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).ToArray
                       d.btn_exit.PerformClick()
-                  End Sub, Sub() Board.ToolStripMenuItem6.PerformClick())
+                  End Sub, Sub() Board.RemoveSavedGameToolStripMenuItem.PerformClick())
         Assert.Equal({"two"}, left)
         For Each table In {"SaveGames where ID", "Player where GME_ID", "Pawns where GME_ID", "Logrecord where MHN_ID"}
             Assert.Equal(0, Count(table.Split(" "c)(0), "where " & table.Split(" "c)(2) & " <> 2"))
