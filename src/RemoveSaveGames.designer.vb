@@ -24,7 +24,7 @@ Partial Class RemoveSaveGames
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(RemoveSaveGames))
         Me.btn_exit = New System.Windows.Forms.Button()
-        Me.btn_restore = New System.Windows.Forms.Button()
+        Me.btn_delete = New System.Windows.Forms.Button()
         Me.lv = New System.Windows.Forms.ListView()
         Me.Game_ID = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.TimeStamp = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
@@ -48,16 +48,16 @@ Partial Class RemoveSaveGames
         Me.btn_exit.Text = "Exit"
         Me.btn_exit.UseVisualStyleBackColor = True
         '
-        'btn_restore
+        'btn_delete
         '
-        Me.btn_restore.Image = CType(resources.GetObject("btn_restore.Image"), System.Drawing.Image)
-        Me.btn_restore.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.btn_restore.Location = New System.Drawing.Point(31, 275)
-        Me.btn_restore.Name = "btn_restore"
-        Me.btn_restore.Size = New System.Drawing.Size(161, 27)
-        Me.btn_restore.TabIndex = 109
-        Me.btn_restore.Text = "Delete Selection"
-        Me.btn_restore.UseVisualStyleBackColor = True
+        Me.btn_delete.Image = CType(resources.GetObject("btn_delete.Image"), System.Drawing.Image)
+        Me.btn_delete.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btn_delete.Location = New System.Drawing.Point(31, 275)
+        Me.btn_delete.Name = "btn_delete"
+        Me.btn_delete.Size = New System.Drawing.Size(161, 27)
+        Me.btn_delete.TabIndex = 109
+        Me.btn_delete.Text = "Delete Selection"
+        Me.btn_delete.UseVisualStyleBackColor = True
         '
         'lv
         '
@@ -127,7 +127,7 @@ Partial Class RemoveSaveGames
         Me.ClientSize = New System.Drawing.Size(547, 332)
         Me.ControlBox = False
         Me.Controls.Add(Me.btn_exit)
-        Me.Controls.Add(Me.btn_restore)
+        Me.Controls.Add(Me.btn_delete)
         Me.Controls.Add(Me.lv)
         Me.Controls.Add(Me.lbl_batch_list)
         Me.Controls.Add(Me.btn_cancel)
@@ -143,7 +143,7 @@ Partial Class RemoveSaveGames
 
     End Sub
     Friend WithEvents btn_exit As System.Windows.Forms.Button
-    Friend WithEvents btn_restore As System.Windows.Forms.Button
+    Friend WithEvents btn_delete As System.Windows.Forms.Button
     Friend WithEvents lv As System.Windows.Forms.ListView
     Friend WithEvents Game_ID As System.Windows.Forms.ColumnHeader
     Friend WithEvents TimeStamp As System.Windows.Forms.ColumnHeader

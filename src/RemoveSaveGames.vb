@@ -62,7 +62,7 @@ Public Class RemoveSaveGames
     Private Sub InitControls()
         Me.btn_cancel.Enabled = True
         Me.btn_exit.Enabled = True
-        Me.btn_restore.Enabled = False
+        Me.btn_delete.Enabled = False
         ' Only Cancel sets this True, which lets the caller tell Cancel from Exit.
         CancelWasPressed = False
     End Sub
@@ -92,21 +92,21 @@ Public Class RemoveSaveGames
     Private Sub lv_MouseClick(sender As Object, e As MouseEventArgs) Handles lv.MouseClick
         Dim SelectedItemsCount As Integer = lv.SelectedItems.Count
         If SelectedItemsCount = 0 Then
-            Me.btn_restore.Enabled = False
+            Me.btn_delete.Enabled = False
         Else
-            Me.btn_restore.Enabled = True
+            Me.btn_delete.Enabled = True
         End If
     End Sub
 
     Private Sub lv_MouseUp(sender As Object, e As MouseEventArgs) Handles lv.MouseUp
         If lv.SelectedItems.Count = 0 Then
-            Me.btn_restore.Enabled = False
+            Me.btn_delete.Enabled = False
         Else
-            Me.btn_restore.Enabled = True
+            Me.btn_delete.Enabled = True
         End If
     End Sub
 
-    Private Sub btn_restore_Click(sender As Object, e As EventArgs) Handles btn_restore.Click
+    Private Sub btn_restore_Click(sender As Object, e As EventArgs) Handles btn_delete.Click
         Dim Query As String
         Me.Cursor = Cursors.AppStarting
         For Each item As ListViewItem In Me.lv.SelectedItems

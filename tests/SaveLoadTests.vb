@@ -131,7 +131,7 @@ Public Class SaveLoadTests
                       d.lv.Items(0).Selected = True
                       d.lv.Items(2).Selected = True
                       Raise(d.lv, "OnMouseClick", Mouse(MouseButtons.Left))
-                      d.btn_restore.PerformClick()
+                      d.btn_delete.PerformClick()
                       left = d.lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).ToArray
                       d.btn_exit.PerformClick()
                   End Sub, Sub() Board.RemoveSavedGameToolStripMenuItem.PerformClick())
