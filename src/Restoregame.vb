@@ -28,14 +28,11 @@ Public Class Restoregame
 
     End Sub
 
-    ''' <summary>
-    ''' Connect.State = 1 is ConnectionState.Open.
-    ''' </summary>
     Private Sub btn_cancel_Click(sender As Object, e As EventArgs) Handles btn_cancel.Click
         '
         '   Close the database in case it is open
         '
-        If Connect.State = 1 Then Connect.Close()
+        If Connect.State = ConnectionState.Open Then Connect.Close()
 
         txt_game_id.Text = ""
         txt_date.Text = ""
@@ -78,7 +75,7 @@ Public Class Restoregame
         '
         '   Close the database in case it is open
         '
-        If Connect.State = 1 Then Connect.Close()
+        If Connect.State = ConnectionState.Open Then Connect.Close()
 
         txt_game_id.Text = ""
         txt_date.Text = ""
@@ -93,7 +90,7 @@ Public Class Restoregame
     Private Sub btn_restore_Click(sender As Object, e As EventArgs) Handles btn_restore.Click
 
         Dim WorkString As String
-        Dim RecordNotFound As Boolean = False
+        Dim RecordFound As Boolean = False
 
         Me.Cursor = Cursors.AppStarting
 
@@ -142,11 +139,10 @@ Public Class Restoregame
         WorkString = "select * from SaveGames where ID =" & CInt(txt_game_id.Text)
         ' CInt throws on an empty or non-numeric txt_game_id. The restore button is only enabled
         ' after lv_MouseClick has filled that box from a selected row.
-        SaveGameArray(0) = SQL.Get_SaveGames(WorkString, RecordNotFound)
+        SaveGameArray(0) = SQL.Get_SaveGames(WorkString, RecordFound)
 
-        ' The flag works inverted to its name. False aborts the restore, so it reads True when the
-        ' data was found. The same applies to the checks in steps 3 and 4.
-        If RecordNotFound = False Then
+        ' False aborts the restore. The same applies to the checks in steps 3 and 4.
+        If RecordFound = False Then
             Me.Cursor = Cursors.Default
             MsgBox("Could not retrieve Meta Game Data, restore not possible")
             GameStage = "Idle"
@@ -201,9 +197,9 @@ Public Class Restoregame
 
         WorkString = "select * from Player where GME_ID =" & CInt(txt_game_id.Text)
 
-        RecordNotFound = Get_player(WorkString)
+        RecordFound = Get_player(WorkString)
 
-        If RecordNotFound = False Then
+        If RecordFound = False Then
             Me.Cursor = Cursors.Default
             MsgBox("Could not retrieve Player Information, restore not possible")
             GameStage = "Idle"
@@ -220,9 +216,9 @@ Public Class Restoregame
 
         WorkString = "select * from Pawns where GME_ID =" & CInt(txt_game_id.Text)
 
-        RecordNotFound = Get_Pawns(WorkString)
+        RecordFound = Get_Pawns(WorkString)
 
-        If RecordNotFound = False Then
+        If RecordFound = False Then
             Me.Cursor = Cursors.Default
             MsgBox("Could not retrieve Pawn Information, restore not possible")
             GameStage = "Idle"
@@ -230,9 +226,9 @@ Public Class Restoregame
             Exit Sub
         End If
 
-        RecordNotFound = RestorePawns()
+        RecordFound = RestorePawns()
 
-        If RecordNotFound = False Then
+        If RecordFound = False Then
             MsgBox("Could not retrieve Pawn Information, restore not possible")
             '   Go back to Idle stage and return
             GameStage = "Idle"
@@ -260,7 +256,7 @@ Public Class Restoregame
         '
         '   Close the database
         '
-        If Connect.State = 1 Then Connect.Close()
+        If Connect.State = ConnectionState.Open Then Connect.Close()
         '
         '   Return to the MainFrm
         '
