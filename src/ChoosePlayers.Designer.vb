@@ -37,11 +37,11 @@ Partial Class ChoosePlayers
         Me.txt_alias_player1 = New System.Windows.Forms.TextBox()
         Me.btn_cancel = New System.Windows.Forms.Button()
         Me.btn_ok = New System.Windows.Forms.Button()
-        Me.pb_amber = New System.Windows.Forms.PictureBox()
-        Me.pb_jackal = New System.Windows.Forms.PictureBox()
-        Me.cmb_red = New System.Windows.Forms.ComboBox()
-        CType(Me.pb_amber, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.pb_jackal, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pb_yellow = New System.Windows.Forms.PictureBox()
+        Me.pb_green = New System.Windows.Forms.PictureBox()
+        Me.cmb_green = New System.Windows.Forms.ComboBox()
+        CType(Me.pb_yellow, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.pb_green, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'Label6
@@ -170,37 +170,37 @@ Partial Class ChoosePlayers
         Me.btn_ok.Text = "&Start game"
         Me.btn_ok.UseVisualStyleBackColor = True
         '
-        'pb_amber
+        'pb_yellow
         '
-        Me.pb_amber.BackColor = System.Drawing.Color.Transparent
-        Me.pb_amber.Image = CType(resources.GetObject("pb_amber.Image"), System.Drawing.Image)
-        Me.pb_amber.Location = New System.Drawing.Point(90, 120)
-        Me.pb_amber.Name = "pb_amber"
-        Me.pb_amber.Size = New System.Drawing.Size(50, 50)
-        Me.pb_amber.TabIndex = 53
-        Me.pb_amber.TabStop = False
+        Me.pb_yellow.BackColor = System.Drawing.Color.Transparent
+        Me.pb_yellow.Image = CType(resources.GetObject("pb_yellow.Image"), System.Drawing.Image)
+        Me.pb_yellow.Location = New System.Drawing.Point(90, 120)
+        Me.pb_yellow.Name = "pb_yellow"
+        Me.pb_yellow.Size = New System.Drawing.Size(50, 50)
+        Me.pb_yellow.TabIndex = 53
+        Me.pb_yellow.TabStop = False
         '
-        'pb_jackal
+        'pb_green
         '
-        Me.pb_jackal.BackColor = System.Drawing.Color.Transparent
-        Me.pb_jackal.Image = CType(resources.GetObject("pb_jackal.Image"), System.Drawing.Image)
-        Me.pb_jackal.Location = New System.Drawing.Point(90, 28)
-        Me.pb_jackal.Name = "pb_jackal"
-        Me.pb_jackal.Size = New System.Drawing.Size(50, 50)
-        Me.pb_jackal.TabIndex = 52
-        Me.pb_jackal.TabStop = False
+        Me.pb_green.BackColor = System.Drawing.Color.Transparent
+        Me.pb_green.Image = CType(resources.GetObject("pb_green.Image"), System.Drawing.Image)
+        Me.pb_green.Location = New System.Drawing.Point(90, 28)
+        Me.pb_green.Name = "pb_green"
+        Me.pb_green.Size = New System.Drawing.Size(50, 50)
+        Me.pb_green.TabIndex = 52
+        Me.pb_green.TabStop = False
         '
-        'cmb_red
+        'cmb_green
         '
-        Me.cmb_red.BackColor = System.Drawing.SystemColors.Window
-        Me.cmb_red.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cmb_red.ForeColor = System.Drawing.Color.Black
-        Me.cmb_red.FormattingEnabled = True
-        Me.cmb_red.Items.AddRange(New Object() {"Human Opponent", "Computer Opponent"})
-        Me.cmb_red.Location = New System.Drawing.Point(162, 57)
-        Me.cmb_red.Name = "cmb_red"
-        Me.cmb_red.Size = New System.Drawing.Size(152, 21)
-        Me.cmb_red.TabIndex = 54
+        Me.cmb_green.BackColor = System.Drawing.SystemColors.Window
+        Me.cmb_green.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmb_green.ForeColor = System.Drawing.Color.Black
+        Me.cmb_green.FormattingEnabled = True
+        Me.cmb_green.Items.AddRange(New Object() {"Human Opponent", "Computer Opponent"})
+        Me.cmb_green.Location = New System.Drawing.Point(162, 57)
+        Me.cmb_green.Name = "cmb_green"
+        Me.cmb_green.Size = New System.Drawing.Size(152, 21)
+        Me.cmb_green.TabIndex = 54
         '
         'ChoosePlayers
         '
@@ -209,9 +209,9 @@ Partial Class ChoosePlayers
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(187, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(194, Byte), Integer))
         Me.ClientSize = New System.Drawing.Size(487, 272)
         Me.ControlBox = False
-        Me.Controls.Add(Me.cmb_red)
-        Me.Controls.Add(Me.pb_amber)
-        Me.Controls.Add(Me.pb_jackal)
+        Me.Controls.Add(Me.cmb_green)
+        Me.Controls.Add(Me.pb_yellow)
+        Me.Controls.Add(Me.pb_green)
         Me.Controls.Add(Me.Label6)
         Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.Label1)
@@ -230,8 +230,8 @@ Partial Class ChoosePlayers
         Me.Name = "ChoosePlayers"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "ChoosePlayers"
-        CType(Me.pb_amber, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.pb_jackal, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.pb_yellow, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.pb_green, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -250,7 +250,7 @@ Partial Class ChoosePlayers
     Friend WithEvents txt_alias_player1 As System.Windows.Forms.TextBox
     Friend WithEvents btn_cancel As System.Windows.Forms.Button
     Friend WithEvents btn_ok As System.Windows.Forms.Button
-    Friend WithEvents pb_amber As System.Windows.Forms.PictureBox
-    Friend WithEvents pb_jackal As System.Windows.Forms.PictureBox
-    Friend WithEvents cmb_red As System.Windows.Forms.ComboBox
+    Friend WithEvents pb_yellow As System.Windows.Forms.PictureBox
+    Friend WithEvents pb_green As System.Windows.Forms.PictureBox
+    Friend WithEvents cmb_green As System.Windows.Forms.ComboBox
 End Class

@@ -12,11 +12,11 @@ Public Class ChoosePlayers
         ' entry at index 1.
         If PlayerSequence(0).MyTypeOfPlayer = "Human Opponent" Then
 
-            cmb_red.SelectedIndex = 0
+            cmb_green.SelectedIndex = 0
 
         Else
 
-            cmb_red.SelectedIndex = 1
+            cmb_green.SelectedIndex = 1
 
         End If
 
@@ -48,7 +48,7 @@ Public Class ChoosePlayers
         PlayerSequence(0).myAlias = txt_alias_player1.Text
         ' The stored type is the combo text, so it must stay identical to the "Human Opponent"
         ' string tested on load.
-        PlayerSequence(0).MyTypeOfPlayer = cmb_red.Text
+        PlayerSequence(0).MyTypeOfPlayer = cmb_green.Text
 
         PlayerSequence(1).myAlias = txt_alias_player2.Text
         PlayerSequence(1).MyTypeOfPlayer = cmb_yellow.Text
