@@ -773,7 +773,7 @@ Module MainMod
 
         Dim i As Integer = -1
         Dim profit As Integer = 0
-        Dim PawnArrayNumber As Integer = -1
+        Dim CurrentCircuitNumber As Integer = -1
         Dim DestinationNumber As Integer = -1
         Dim Destination As PictureBox = Nothing
         Dim CurrentArrayNumber As Integer = 0
@@ -850,12 +850,12 @@ Module MainMod
 
                 ' The digits after "c_g" are green's own cell number. For example, c_g06_y01 gives
                 ' 6.
-                PawnArrayNumber = CInt(Mid(Pawns(i).MyCurrentLocation.Name, 4, 2)) ' extract circuit number
+                CurrentCircuitNumber = CInt(Mid(Pawns(i).MyCurrentLocation.Name, 4, 2))
 
                 ' Rule 1: If pawn belongs to green, is on circuit and a front row space is Freed-Up by a pawn being sent back to home from the yellow sacred line,
                 ' then the player must play the die roll of 6 by placing a new green pawn on the vacant space in his own front row (unless all spaces in his front row
                 ' are occupied, in which case a regular move is played from the 6 to as far up the circuit as legally possible).
-                If PawnArrayNumber = 6 Then
+                If CurrentCircuitNumber = 6 Then
                     If Not Pawns(i).Ousted Then
                         Dim NextAvailableSpot As PictureBox = GetFreePositionInYellowHome()
                         If Not NextAvailableSpot Is Nothing Then
@@ -878,7 +878,7 @@ Module MainMod
                     End If
                 End If
                 ' 1st. search destination 
-                DestinationNumber = PawnArrayNumber + Score
+                DestinationNumber = CurrentCircuitNumber + Score
                 If DestinationNumber > 10 Then
                     DestinationNumber = DestinationNumber - 10
                 End If
