@@ -84,7 +84,6 @@ Module Init
         Dim s As String = "User has ended this Game"
         log(s)
         MainMod.Info("Game Idle")
-        GameStage = "Idle"
         MainFrm.btn_cast.Enabled = False
         MainFrm.btn_cast.Image = graphics.pb_cast_disabled.Image
         MainFrm.move_options.Enabled = False

@@ -170,7 +170,6 @@ Public Class MainFrm
             DiceClickBeingProcessed = True
         End If
 
-        DiceClickBeingProcessed = True
         Dim myDiceResult As Integer
 
         ' Randomize reseeds the generator from the system timer on every roll.

@@ -289,8 +289,6 @@ Module MainMod
     End Sub
 
     Public Sub DoBoardDragEnter(ByRef sender As Object, ByRef e As DragEventArgs, pb As PictureBox)
-        Dim ThisPictureBox As PictureBox = CType(sender, PictureBox)
-        Dim kader As PictureBox = MainFrm.focus_kader
         ' Every cell reports Copy. Which cell accepts the drop is decided by AllowDrop, set in
         ' DoBoardMouseDown.
         e.Effect = DragDropEffects.Copy
@@ -350,11 +348,6 @@ Module MainMod
             Bron.Tag = ""
 
             Dim x_cur, y_cur, x_dest, y_dest As Long
-            x_cur = .Location.X
-            y_cur = .Location.Y
-            x_dest = Bestemming.Location.X
-            y_dest = Bestemming.Location.Y
-
             x_cur = .Location.X
             y_cur = .Location.Y
             x_dest = Bestemming.Location.X
@@ -724,7 +717,7 @@ Module MainMod
                             PossibleMoves(i) = PossibleMoves(DestinationArrayNumber)
                             PossibleMoves(DestinationArrayNumber) = Variable
                             ' This counts swaps. Any nonzero count forces another pass.
-                            treft_ontij = treft_ontij + +1
+                            treft_ontij = treft_ontij + 1
                         End If
                     Next
                 Loop Until treft_ontij = 0 And stap = 1
@@ -946,7 +939,7 @@ Module MainMod
                             Variable = PossibleMoves(i)
                             PossibleMoves(i) = PossibleMoves(DestinationArrayNumber)
                             PossibleMoves(DestinationArrayNumber) = Variable
-                            treft_ontij = treft_ontij + +1
+                            treft_ontij = treft_ontij + 1
                         End If
                     Next
                 Loop Until treft_ontij = 0 And stap = 1
@@ -960,7 +953,6 @@ Module MainMod
     Public Function GetFreePositionInYellowHome() As PictureBox
         ' check if any Yellow home space available
 
-        Dim ThisSacredSpot As PictureBox = Nothing
         Dim FirstAvailableSpot As PictureBox = Nothing
         Dim NextAvailableSpot As PictureBox = Nothing
         Dim NextSpotNumber As Integer
@@ -971,7 +963,7 @@ Module MainMod
             ' when all four are occupied.
             For NextSpotNumber = 4 To 1 Step -1
 
-                NextAvailableSpot = TryCast(MainFrm.Controls(("home_y0" & NextSpotNumber.ToString())), PictureBox) ' has to be forward so that it will fill the yellow home
+                NextAvailableSpot = TryCast(MainFrm.Controls("home_y0" & NextSpotNumber.ToString()), PictureBox) ' has to be forward so that it will fill the yellow home
                 If NextAvailableSpot.Tag = "" Then
                     FirstAvailableSpot = NextAvailableSpot
                     Exit For
@@ -986,7 +978,6 @@ Module MainMod
     Public Function GetFreePositionInGreenHome() As PictureBox
         ' check if any yellow sacred spot available
 
-        Dim ThisSacredSpot As PictureBox = Nothing
         Dim FirstAvailableSpot As PictureBox = Nothing
         Dim NextAvailableSpot As PictureBox = Nothing
         Dim NextSpotNumber As Integer
@@ -998,7 +989,7 @@ Module MainMod
                 ' The scan runs 04 down to 01. Finally returns whatever was found, or Nothing,
                 ' even after an error message.
                 For NextSpotNumber = 4 To 1 Step -1
-                    NextAvailableSpot = TryCast(MainFrm.Controls(("home_g0" & NextSpotNumber.ToString())), PictureBox) ' has to be forward so that it will fill the green home
+                    NextAvailableSpot = TryCast(MainFrm.Controls("home_g0" & NextSpotNumber.ToString()), PictureBox) ' has to be forward so that it will fill the green home
                     If NextAvailableSpot.Tag = "" Then
                         FirstAvailableSpot = NextAvailableSpot
                         Exit For
@@ -1153,7 +1144,7 @@ Module MainMod
         ' sender and target, and the event arguments are never read by DoBoardDragDrop.
         Dim sender As PictureBox = PossibleMoves(0).Source
         Dim Destination As PictureBox = PossibleMoves(0).Destination
-        DoBoardDragDrop(CObj(Destination), Nothing, sender, Destination)
+        DoBoardDragDrop(Destination, Nothing, sender, Destination)
         System.Windows.Forms.Application.DoEvents()
     End Sub
 
@@ -1174,8 +1165,7 @@ Module MainMod
     Public Function GetErrorLineNumber(ByRef ex As Exception) As String
         Dim Reply As String
 
-        Dim st As StackTrace = New StackTrace(True)
-        st = New StackTrace(ex, True)
+        Dim st As StackTrace = New StackTrace(ex, True)
         'Get the first stack frame
         Dim sf As StackFrame = st.GetFrame(0)
         Reply = "Error at Line: " & sf.GetFileLineNumber().ToString()

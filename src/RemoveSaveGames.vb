@@ -54,8 +54,6 @@ Public Class RemoveSaveGames
                 WriteLog("[VulEdit_lv] error: " & ex.Message)
             End If
             MsgBox("[VulEdit_lv] error: " & ex.Message)
-        Finally
-            Dim LVID As Integer = Me.lv.Items.Count
         End Try
     End Sub
 

@@ -277,7 +277,6 @@ Module SQL
             RDR.Close()
             SQLCmd.CommandText = "insert into GME_SEQ1 (NEXTVAL) values (" & MHN_NEXTVAL & ");"
             SQLCmd.ExecuteNonQuery()
-            RDR.Close()
             RDR.Dispose()
             Connect.Close()
             If Connect.State = ConnectionState.Closed Then Connect.Open()
