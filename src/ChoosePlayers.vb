@@ -10,7 +10,7 @@ Public Class ChoosePlayers
 
         ' Anything other than "Human Opponent", including an empty type, preselects the computer
         ' entry at index 1.
-        If PlayerSequence(0).MyTypeOfPlayer = "Human Opponent" Then
+        If PlayerSequence(0).MyTypeOfPlayer = HumanOpponent Then
 
             cmb_green.SelectedIndex = 0
 
@@ -20,7 +20,7 @@ Public Class ChoosePlayers
 
         End If
 
-        If PlayerSequence(1).MyTypeOfPlayer = "Human Opponent" Then
+        If PlayerSequence(1).MyTypeOfPlayer = HumanOpponent Then
 
             cmb_yellow.SelectedIndex = 0
 
@@ -46,8 +46,8 @@ Public Class ChoosePlayers
     Private Sub btn_ok_Click(sender As Object, e As EventArgs) Handles btn_ok.Click
 
         PlayerSequence(0).myAlias = txt_alias_player1.Text
-        ' The stored type is the combo text, so it must stay identical to the "Human Opponent"
-        ' string tested on load.
+        ' The stored type is the combo text, so it must stay identical to HumanOpponent, which is
+        ' tested on load.
         PlayerSequence(0).MyTypeOfPlayer = cmb_green.Text
 
         PlayerSequence(1).myAlias = txt_alias_player2.Text

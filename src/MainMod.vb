@@ -217,7 +217,7 @@ Module MainMod
 
             ' The computer plays the top-ranked move at once. This calls DoBoardDragDrop again
             ' from inside this call, so extra turns nest on the call stack.
-            If PlayerSequence(CurrentPlayer).MyTypeOfPlayer = "Computer Opponent" Then
+            If PlayerSequence(CurrentPlayer).MyTypeOfPlayer = ComputerOpponent Then
                 ' if computer opponent force the computer to choose a move
                 ComputerDoBestMove()
                 Exit Sub
@@ -245,7 +245,7 @@ Module MainMod
             Waiting4Selection = False
             DiceClickBeingProcessed = False
 
-            If PlayerSequence(CurrentPlayer).MyTypeOfPlayer = "Computer Opponent" Then
+            If PlayerSequence(CurrentPlayer).MyTypeOfPlayer = ComputerOpponent Then
                 Info(PlayerSequence(CurrentPlayer).myAlias & " throws the die.")
                 ' if computer opponent force em to throw the die
                 MainFrm.btn_cast_Click(Nothing, Nothing)
@@ -269,7 +269,7 @@ Module MainMod
             Waiting4Selection = False
             DiceClickBeingProcessed = False
 
-            If PlayerSequence(CurrentPlayer).MyTypeOfPlayer = "Computer Opponent" Then
+            If PlayerSequence(CurrentPlayer).MyTypeOfPlayer = ComputerOpponent Then
                 Info(PlayerSequence(CurrentPlayer).myAlias & " throws the die.")
                 ' if computer opponent force em to throw the die
                 MainFrm.btn_cast_Click(Nothing, Nothing)
@@ -1051,7 +1051,7 @@ Module MainMod
         ' The Running check keeps the computer from throwing after DeclareWinner or a stop has set
         ' the game to Idle.
         If GameStage = "Running" And
-           PlayerSequence(CurrentPlayer).MyTypeOfPlayer = "Computer Opponent" Then ' make that computer makes a move for its own turn.
+           PlayerSequence(CurrentPlayer).MyTypeOfPlayer = ComputerOpponent Then ' make that computer makes a move for its own turn.
             ' if computer opponent force em to throw the die
             MainFrm.btn_cast_Click(Nothing, Nothing)
         End If
@@ -1122,7 +1122,7 @@ Module MainMod
 
         Select Case PlayerSequence(CurrentPlayer).MyTypeOfPlayer
 
-            Case "Human Opponent"
+            Case HumanOpponent
                 If BestMove <> "" Then
                     Info(BestMove)
                 Else
@@ -1132,7 +1132,7 @@ Module MainMod
                 MainFrm.move_options.Image = graphics.moves_enabled.Image
                 ' no need for auto move command. Implemented through an initial board mouse down event
 
-            Case "Computer Opponent"
+            Case ComputerOpponent
                 ComputerDoBestMove()
         End Select
 

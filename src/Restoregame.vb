@@ -287,9 +287,9 @@ Public Class Restoregame
             MainFrm.btn_cast.Image = graphics.pb_cast_enabled.Image
             Select Case (PlayerSequence(CurrentPlayer).MyTypeOfPlayer)
                 '   human player
-                Case "Human Opponent"
+                Case HumanOpponent
                 '   computer player
-                Case "Computer Opponent"
+                Case ComputerOpponent
                     '	Simulate a btn_cast click for user convenience
                     MainFrm.btn_cast_Click(Nothing, Nothing)
 
