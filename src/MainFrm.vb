@@ -218,7 +218,7 @@ Public Class MainFrm
     End Sub
 
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles SaveCurrentGameToolStripMenuItem.Click
+    Private Sub SaveCurrentGameToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveCurrentGameToolStripMenuItem.Click
         ' Saving is only offered for a running game. Otherwise it shows a message and opens no
         ' dialog.
         If Not GameStage = "Running" Then
@@ -907,7 +907,7 @@ Public Class MainFrm
         DoBoardDragLeave(sender, e, home_y02)
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles LoadPreviousGameToolStripMenuItem.Click
+    Private Sub LoadPreviousGameToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoadPreviousGameToolStripMenuItem.Click
         If GameStage = "Running" Then
             ' A YesNo box only returns Yes or No, so only No leaves the current game running. When
             ' no game is running, the restore dialog opens without asking.
@@ -962,7 +962,7 @@ Public Class MainFrm
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles RemoveSavedGameToolStripMenuItem.Click
+    Private Sub RemoveSavedGameToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RemoveSavedGameToolStripMenuItem.Click
         RemoveSaveGames.ShowDialog()
     End Sub
 
@@ -991,11 +991,11 @@ Public Class MainFrm
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles AboutProfessorIrvingFinkelToolStripMenuItem.Click
+    Private Sub AboutProfessorIrvingFinkelToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AboutProfessorIrvingFinkelToolStripMenuItem.Click
         Finkel.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles GameRulesToolStripMenuItem.Click
+    Private Sub GameRulesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GameRulesToolStripMenuItem.Click
         Dim helpfile As String
         ' The help file is looked up next to the path in the first command-line argument, which is
         ' the program as it was started.
