@@ -104,7 +104,7 @@ Public Class RemoveSaveGames
         End If
     End Sub
 
-    Private Sub btn_restore_Click(sender As Object, e As EventArgs) Handles btn_delete.Click
+    Private Sub btn_delete_Click(sender As Object, e As EventArgs) Handles btn_delete.Click
         Dim Query As String
         Me.Cursor = Cursors.AppStarting
         For Each item As ListViewItem In Me.lv.SelectedItems
